@@ -68,20 +68,20 @@ Public Class frmAcessoMSAccess
 
         DbConnection = New OleDbConnection(strConnection)
 
-        ' Open runs before the Try, so a failure to connect is not caught by this handler.
-        DbConnection.Open()
-
         Dim strSql As String = "SELECT * from Customers"
         DbDataAdapter = New OleDbDataAdapter(strSql, DbConnection)
         DataSet = New DataSet
 
         Try
+            DbConnection.Open()
             DbDataAdapter.Fill(DataSet, "Customers")
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            DbConnection.Close()
         End Try
 
-        ' When Fill fails, no "Customers" table exists, the lookup returns Nothing and the grid is
+        ' When Open or Fill fails, no "Customers" table exists, the lookup returns Nothing and the grid is
         ' unbound.
         dgvDados.DataSource = DataSet.Tables("Customers")
     End Sub
@@ -92,7 +92,7 @@ Public Class frmAcessoMSAccess
 
     ''' <summary>
     ''' Returns customers whose country equals the combo's text exactly, as a view the grid can bind
-    ''' to.
+    ''' to; when the database can't be read, shows why and returns Nothing.
     ''' </summary>
     Protected Function GetDataSource() As ICollection
 
@@ -106,19 +106,25 @@ Public Class frmAcessoMSAccess
 
         cn = New OleDbConnection(strConn)
 
-        cn.Open()
+        Try
+            cn.Open()
 
-        Dim strSql As String = "SELECT * FROM Customers" _
-            & " WHERE country = ?"
+            Dim strSql As String = "SELECT * FROM Customers" _
+                & " WHERE country = ?"
 
-        da = New OleDbDataAdapter(strSql, cn)
-        ' OLE DB binds "?" placeholders by position, not by name, so the order of added parameters
-        ' must match the order of the placeholders in the SQL.
-        da.SelectCommand.Parameters.AddWithValue("country", cboPais.Text)
-        ds = New DataSet
+            da = New OleDbDataAdapter(strSql, cn)
+            ' OLE DB binds "?" placeholders by position, not by name, so the order of added parameters
+            ' must match the order of the placeholders in the SQL.
+            da.SelectCommand.Parameters.AddWithValue("country", cboPais.Text)
+            ds = New DataSet
 
-        da.Fill(ds)
-        cn.Close()
+            da.Fill(ds)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return Nothing
+        Finally
+            cn.Close()
+        End Try
         dtview = New DataView(ds.Tables(0))
 
         Return dtview
@@ -231,8 +237,8 @@ Public Class frmAcessoMSAccess
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        ' SelectedValue holds a ProductId only after Button6 has bound the list.
-        MsgBox(cboProdutos.Text & " -- " & cboProdutos.SelectedValue.ToString)
+        ' SelectedValue holds a ProductId only after Button6 has bound the list; before that it is empty.
+        MsgBox(cboProdutos.Text & " -- " & cboProdutos.SelectedValue?.ToString)
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click

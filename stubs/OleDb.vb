@@ -56,7 +56,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(ToSqlite().ExecuteReader())
+            Return New OleDbDataReader(ToSqlite())
         End Function
 
         Public Sub Dispose()
@@ -88,10 +88,13 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbDataReader
+        Private ReadOnly command As SqliteCommand
         Private ReadOnly reader As SqliteDataReader
 
-        Friend Sub New(reader As SqliteDataReader)
-            Me.reader = reader
+        ' Close disposes the command too, so that closing the connection then frees the file, as with Jet.
+        Friend Sub New(command As SqliteCommand)
+            Me.command = command
+            reader = command.ExecuteReader()
         End Sub
 
         Public Function Read() As Boolean
@@ -122,6 +125,7 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             reader.Close()
+            command.Dispose()
         End Sub
     End Class
 

@@ -50,6 +50,13 @@ Public Class FormJobsTests
                 Select CStr(row.Cells("CustomerID").Value)).ToArray()
     End Function
 
+    ' How many of this process's open files are the database under the drive, as /proc lists them.
+    Private Shared Function OpenHandles(drive As String) As Integer
+        Dim ls As Process = Process.Start(New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess().Id & "/fd") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Return ls.StandardOutput.ReadToEnd().Split(vbLf).Count(Function(line) line.Contains(drive))
+    End Function
+
     Private Class ProgramStart
         Inherits Global.Menu_ListView.My.MyApplication
 
@@ -77,11 +84,16 @@ Public Class FormJobsTests
     End Sub
 
     <Fact>
-    Public Sub Button2BindsTheCustomersTable()
+    Public Sub Button2BindsTheCustomersTableOrShowsTheError()
         form.Button2.PerformClick()
         Dim table As DataTable = form.dgvDados.DataSource
         Assert.Equal("Customers", table.TableName)
         Assert.Equal({"ALFA1", "BETA2", "GAMA3"}, GridCustomers())
+        Assert.Equal(0, OpenHandles(Northwind))
+
+        Environment.SetEnvironmentVariable("JET_DRIVE_ROOT", NoDatabase)
+        Assert.Single(Messages(Sub() form.Button2.PerformClick()))
+        Assert.Null(form.dgvDados.DataSource)
     End Sub
 
     <Fact>
@@ -112,6 +124,7 @@ Public Class FormJobsTests
 
     <Fact>
     Public Sub Button7ShowsTheProductThatButton6Listed()
+        Assert.Equal({" -- "}, Messages(Sub() form.Button7.PerformClick()))
         form.Button6.PerformClick()
         Assert.Equal({"Cafe torrado", "Bolo de mel", "Sumo de laranja"}, From item In form.cboProdutos.Items Select form.cboProdutos.GetItemText(item))
         form.cboProdutos.SelectedIndex = 1
