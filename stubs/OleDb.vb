@@ -91,7 +91,6 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly command As SqliteCommand
         Private ReadOnly reader As SqliteDataReader
 
-        ' Close disposes the command too, so that closing the connection then frees the file, as with Jet.
         Friend Sub New(command As SqliteCommand)
             Me.command = command
             reader = command.ExecuteReader()
@@ -123,6 +122,7 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
+        ' Close disposes the command too, so that closing the connection then frees the file, as with Jet.
         Public Sub Close()
             reader.Close()
             command.Dispose()
