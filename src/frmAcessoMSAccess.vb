@@ -23,7 +23,7 @@ Public Class frmAcessoMSAccess
 
     Private Sub conectar()
         Dim dCommand As OleDb.OleDbCommand
-        Dim dReader As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter
+        Dim dAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter
         Dim dConexao As OleDb.OleDbConnection
         Dim dDataset As DataSet = New DataSet
         Dim stringSQL As String
@@ -38,12 +38,12 @@ Public Class frmAcessoMSAccess
             dConexao.Open()
 
             dCommand = New OleDb.OleDbCommand(stringSQL, dConexao)
-            dReader.SelectCommand = dCommand
+            dAdapter.SelectCommand = dCommand
 
             ' Without a table name Fill creates one table, read below as Tables(0).
-            dReader.Fill(dDataset)
+            dAdapter.Fill(dDataset)
 
-            dReader.Dispose()
+            dAdapter.Dispose()
             dCommand.Dispose()
             ' The filled DataSet holds its own copy of the rows, so closing here leaves the grid
             ' binding intact.
