@@ -203,7 +203,7 @@ Public Class frmAcessoMSAccess
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Dim connectionString As String = Nothing
-        Dim sqlConnection1 As OleDbConnection
+        Dim connection As OleDbConnection
         Dim command As OleDbCommand
         Dim da As New OleDbDataAdapter()
         Dim ds As New DataSet()
@@ -213,16 +213,16 @@ Public Class frmAcessoMSAccess
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=c:\dados\Access\Northwind.mdb"
         sql = "select  productId, productName from Products"
 
-        sqlConnection1 = New OleDbConnection(connectionString)
+        connection = New OleDbConnection(connectionString)
         Try
-            sqlConnection1.Open()
-            command = New OleDbCommand(sql, sqlConnection1)
+            connection.Open()
+            command = New OleDbCommand(sql, connection)
             da.SelectCommand = command
             da.Fill(ds)
 
             da.Dispose()
             command.Dispose()
-            sqlConnection1.Close()
+            connection.Close()
 
 
             cboProdutos.DataSource = ds.Tables(0)
