@@ -207,7 +207,6 @@ Public Class frmAcessoMSAccess
         Dim command As OleDbCommand
         Dim da As New OleDbDataAdapter()
         Dim ds As New DataSet()
-        Dim i As Integer = 0
         Dim sql As String = Nothing
 
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=c:\dados\Access\Northwind.mdb"
